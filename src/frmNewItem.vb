@@ -21,7 +21,7 @@ Public Class frmNewItem
         End If
 
         LoadList()
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
