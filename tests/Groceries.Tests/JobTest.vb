@@ -21,13 +21,12 @@ Public MustInherit Class JobTest
         IO.File.WriteAllLines(FileIn(name), lines)
     End Sub
 
-    Protected Function StartMain() As frmMain
+    Protected Sub StartMain()
         If Main IsNot Nothing Then Main.Dispose()
         Main = New frmMain
         Main.Show()
         Application.DoEvents()
-        Return Main
-    End Function
+    End Sub
 
     ' Lets Timer1 (1000 ms) tick at least once.
     Protected Shared Sub WaitForTimer1()

@@ -92,10 +92,14 @@ Public Class JobTests
         Assert.Equal({"Milk|1|$3.49|$0.10"}, Rows(Main.lstList))
     End Sub
 
-    <Fact>
-    Public Sub DeleteRemovesTheSelectedListRowAfterYes()
+    Private Sub StartWithMilkAndBreadOnTheList()
         WriteIni("saved.ini", "[Milk]", "num=1", "price=$3.49", "deposit=", "[Bread]", "num=1", "price=$2.50", "deposit=")
         StartWithCatalog()
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheSelectedListRowAfterYes()
+        StartWithMilkAndBreadOnTheList()
         SelectOnly(Main.lstList, "Milk")
         Answer("Yes")
         Main.mDelete2.PerformClick()
@@ -104,13 +108,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub ArrowsMoveTheSelectedRowAndAreDisabledWhileSorted()
-        WriteIni("saved.ini", "[Milk]", "num=1", "price=$3.49", "deposit=", "[Bread]", "num=1", "price=$2.50", "deposit=")
-        StartWithCatalog()
+        StartWithMilkAndBreadOnTheList()
         SelectOnly(Main.lstList, "Milk")
         ClickArrow(ScrollEventType.SmallIncrement)
-        Assert.Equal({"Bread", "Milk"}, Main.lstList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        Assert.Equal({"Bread", "Milk"}, Rows(Main.lstList).Select(Function(r) r.Split("|"c)(0)).ToArray)
         ClickArrow(ScrollEventType.SmallDecrement)
-        Assert.Equal({"Milk", "Bread"}, Main.lstList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        Assert.Equal({"Milk", "Bread"}, Rows(Main.lstList).Select(Function(r) r.Split("|"c)(0)).ToArray)
         Main.chkSorted.Checked = True
         Assert.False(Main.vScroll.Enabled)
     End Sub
