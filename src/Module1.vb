@@ -81,7 +81,7 @@ Module Module1
         MsgBox("Grocery List Saved!", MsgBoxStyle.OkOnly, "Saved")
     End Sub
     Public Sub UpdateList()
-        If fMain.lstList.Items.Count = 0 Then Exit Sub
+        If fMain.lstList.Items.Count = 0 Then fMain.lblTotal.Text = "" : Exit Sub
         Dim x As Short = 0
         Dim total As Decimal = 0
         For x = 0 To fMain.lstList.Items.Count - 1
@@ -93,7 +93,7 @@ Module Module1
                 total = CDbl(total) + CDbl(fMain.lstList.Items(x).SubItems(3).Text)
             End If
         Next
-        ' An empty list returns early and leaves the last total on screen.
+        ' An empty list returns early with the total blank, as at the start.
         fMain.lblTotal.Text = FormatCurrency(total, 2)
     End Sub
 End Module

@@ -227,6 +227,7 @@ Public Class frmMain
             For i = 0 To lstList.SelectedItems.Count - 1
                 lstList.SelectedItems.Item(0).Remove()
             Next
+            UpdateList()
         End If
     End Sub
 

@@ -98,12 +98,17 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub DeleteRemovesTheSelectedListRowAfterYes()
+    Public Sub DeleteRemovesTheSelectedListRowAfterYesAndUpdatesTheTotal()
         StartWithMilkAndBreadOnTheList()
         SelectOnly(Main.lstList, "Milk")
         Answer("Yes")
         Main.mDelete2.PerformClick()
         Assert.Equal({"Bread|1|$2.50|"}, Rows(Main.lstList))
+        Assert.Equal("$2.50", Main.lblTotal.Text)
+        SelectOnly(Main.lstList, "Bread")
+        Answer("Yes")
+        Main.mDelete2.PerformClick()
+        Assert.Equal("", Main.lblTotal.Text)
     End Sub
 
     <Fact>
