@@ -111,9 +111,9 @@ Public Class frmMain
             Dim totaldepositprice As Decimal = 0
             Dim t As String = InputBox("How many " & lstGroceries.SelectedItems.Item(i).Text & " do you want?", "Add Multiple").Trim
             li.Text = lstGroceries.SelectedItems.Item(i).Text
-            ' A blank answer, a Cancel (which gives an empty string) or a zero all give a quantity
-            ' of 1. Val reads leading digits, so "3 cans" gives 3.
-            If t.Trim = "" Or CInt(Val(t)) = 0 Then qty = "1"
+            ' A blank answer, a Cancel (which gives an empty string), a zero or a negative number
+            ' all give a quantity of 1. Val reads leading digits, so "3 cans" gives 3.
+            If t.Trim = "" Or CInt(Val(t)) <= 0 Then qty = "1"
             If t.Trim <> "" And CInt(Val(t)) > 0 Then qty = CStr(CInt(Val(t)))
             li.SubItems.Add(qty)
             ' The price column holds the line total. For example, qty 3 at 1.50 gives 4.50,
