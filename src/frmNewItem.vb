@@ -9,11 +9,11 @@ Public Class frmNewItem
         Dim deposit, price As Decimal
         ' Val reads only the leading number, so "1.2.3" gives 1.2. Decimal.Round rounds halves to
         ' even, so 2.345 becomes 2.34.
-        deposit = CDec(Val(txtPrice.Text.Trim))
-        deposit = Decimal.Round(deposit, 2)
-        price = CDec(Val(txtDeposit.Text.Trim))
+        price = CDec(Val(txtPrice.Text.Trim))
         price = Decimal.Round(price, 2)
-        WriteINIValue(AppPath & "list.ini", txtProduct.Text.Trim, "price", CStr(deposit))
+        deposit = CDec(Val(txtDeposit.Text.Trim))
+        deposit = Decimal.Round(deposit, 2)
+        WriteINIValue(AppPath & "list.ini", txtProduct.Text.Trim, "price", CStr(price))
         ' The deposit is stored as typed, so a blank deposit stays blank in the list.
         WriteINIValue(AppPath & "list.ini", txtProduct.Text.Trim, "deposit", txtDeposit.Text.Trim)
         If txtProduct.Text.Trim <> Me.Tag Then
