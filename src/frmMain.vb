@@ -15,7 +15,7 @@ Public Class frmMain
     End Sub
 
 #Region " Source Code "
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         fMain = Me
         AppPath = Application.StartupPath
         ' A trailing backslash is ensured so file names can simply be appended to AppPath.
@@ -108,7 +108,7 @@ Public Class frmMain
             Dim li As New ListViewItem
             Dim qty As String
             Dim dpt As Decimal = 0
-            Dim totaldepositprice As Decimal = 0
+            Dim totalprice As Decimal = 0
             Dim t As String = InputBox("How many " & lstGroceries.SelectedItems.Item(i).Text & " do you want?", "Add Multiple").Trim
             li.Text = lstGroceries.SelectedItems.Item(i).Text
             ' A blank answer, a Cancel (which gives an empty string), a zero or a negative number
@@ -118,8 +118,8 @@ Public Class frmMain
             li.SubItems.Add(qty)
             ' The price column holds the line total. For example, qty 3 at 1.50 gives 4.50,
             ' formatted as currency.
-            totaldepositprice = CDbl(lstGroceries.SelectedItems.Item(i).SubItems(1).Text) * CDbl(qty)
-            li.SubItems.Add(FormatCurrency(totaldepositprice, 2)) 'QTY * PRICE.
+            totalprice = CDbl(lstGroceries.SelectedItems.Item(i).SubItems(1).Text) * CDbl(qty)
+            li.SubItems.Add(FormatCurrency(totalprice, 2)) 'QTY * PRICE.
 
             ' A blank catalog deposit leaves dpt at 0, which produces an empty deposit cell rather
             ' than a zero amount.
