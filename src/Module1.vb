@@ -87,10 +87,10 @@ Module Module1
         For x = 0 To fMain.lstList.Items.Count - 1
             ' Blank cells are skipped because CDbl throws on empty text.
             If fMain.lstList.Items(x).SubItems(2).Text <> "" Then
-                total = CDbl(total) + CDbl(fMain.lstList.Items(x).SubItems(2).Text)
+                total = total + CDbl(fMain.lstList.Items(x).SubItems(2).Text)
             End If
             If fMain.lstList.Items(x).SubItems(3).Text <> "" Then
-                total = CDbl(total) + CDbl(fMain.lstList.Items(x).SubItems(3).Text)
+                total = total + CDbl(fMain.lstList.Items(x).SubItems(3).Text)
             End If
         Next
         ' An empty list returns early with the total blank, as at the start.

@@ -180,25 +180,25 @@ Public Class frmMain
 
         If iLen > 40 Then : iLen = 40 : End If
 
-        ColWidth = New Integer() {CInt(iLen), CInt(10), CInt(5)}
-        p.AddLine(New String("Product").PadRight(ColWidth(0)) + New String("Price").PadRight(ColWidth(1)) + New String("Deposit").ToString.PadLeft(ColWidth(2)))
+        ColWidth = New Integer() {iLen, 10, 5}
+        p.AddLine("Product".PadRight(ColWidth(0)) + "Price".PadRight(ColWidth(1)) + "Deposit".PadLeft(ColWidth(2)))
         ' The width 17 equals the price column (10) plus "Deposit" (7, longer than its pad width
         ' of 5), so the rule matches the header width.
-        p.AddLine(New String("-").PadRight(iLen + 17, CChar("-"))) 'use these two lines of code for a full line.
+        p.AddLine("-".PadRight(iLen + 17, "-"c)) 'use these two lines of code for a full line.
 
         For i = 0 To lstList.Items.Count - 1
             ' Prices shorter than six characters, such as "$1.50", get a leading Chr(160) so they
             ' sit one column further right.
             If lstList.Items.Item(i).SubItems.Item(2).Text.Length < 6 Then
-                p.AddLine(New String(lstList.Items.Item(i).SubItems.Item(1).Text & " x " & lstList.Items.Item(i).Text).ToString.PadRight(ColWidth(0)) + New String(CStr(Chr(160) & lstList.Items.Item(i).SubItems.Item(2).Text.Trim)).ToString.PadRight(ColWidth(1)) + lstList.Items.Item(i).SubItems.Item(3).Text.Trim.ToString.PadLeft(ColWidth(2)))
+                p.AddLine((lstList.Items.Item(i).SubItems.Item(1).Text & " x " & lstList.Items.Item(i).Text).PadRight(ColWidth(0)) + (Chr(160) & lstList.Items.Item(i).SubItems.Item(2).Text.Trim).PadRight(ColWidth(1)) + lstList.Items.Item(i).SubItems.Item(3).Text.Trim.PadLeft(ColWidth(2)))
             End If
             If lstList.Items.Item(i).SubItems.Item(2).Text.Length >= 6 Then
-                p.AddLine(New String(lstList.Items.Item(i).SubItems.Item(1).Text & " x " & lstList.Items.Item(i).Text).ToString.PadRight(ColWidth(0)) + lstList.Items.Item(i).SubItems.Item(2).Text.Trim.ToString.PadRight(ColWidth(1)) + lstList.Items.Item(i).SubItems.Item(3).Text.Trim.ToString.PadLeft(ColWidth(2)))
+                p.AddLine((lstList.Items.Item(i).SubItems.Item(1).Text & " x " & lstList.Items.Item(i).Text).PadRight(ColWidth(0)) + lstList.Items.Item(i).SubItems.Item(2).Text.Trim.PadRight(ColWidth(1)) + lstList.Items.Item(i).SubItems.Item(3).Text.Trim.PadLeft(ColWidth(2)))
             End If
         Next
-        p.AddLine(New String("-").PadRight(iLen + 17, CChar("-")))
-        p.AddLine(New String("Total").PadRight(ColWidth(0)) + (New String(" ").PadRight(ColWidth(1))) + lblTotal.Text.ToString.PadLeft(ColWidth(2)))
-        p.AddLine(New String("-").PadRight(iLen + 17, CChar("-")))
+        p.AddLine("-".PadRight(iLen + 17, "-"c))
+        p.AddLine("Total".PadRight(ColWidth(0)) + " ".PadRight(ColWidth(1)) + lblTotal.Text.PadLeft(ColWidth(2)))
+        p.AddLine("-".PadRight(iLen + 17, "-"c))
         p.PreView()
     End Sub
 

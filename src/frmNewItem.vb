@@ -53,7 +53,7 @@ Public Class frmNewItem
             e.Handled = True
         End If
         ' The price box accepts only digits, backspace and the period.
-        If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> ChrW(Keys.Back) And e.KeyChar <> ChrW(46) Then
+        If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> ChrW(Keys.Back) And e.KeyChar <> "."c Then
             e.Handled = True
         End If
     End Sub
